@@ -1,0 +1,56 @@
+Partial Class Form_cloA
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label8 As Label
+    Friend WithEvents Label7 As Label
+    Friend WithEvents Label6 As Label
+    Friend WithEvents Label5 As Label
+    Public WithEvents Frame2 As GroupBox
+    Friend WithEvents Label10 As Label
+    Friend WithEvents Label9 As Label
+    Friend WithEvents Frame3 As GroupBox
+    Friend WithEvents Label20 As Label
+    Friend WithEvents Label19 As Label
+    Friend WithEvents Label18 As Label
+    Friend WithEvents Label17 As Label
+    Friend WithEvents Label16 As Label
+    Friend WithEvents Label15 As Label
+    Public WithEvents Frame4 As GroupBox
+    Friend WithEvents Label23 As Label
+    Friend WithEvents Label22 As Label
+    Friend WithEvents Label21 As Label
+    Friend WithEvents Frm_CL As Windows.Forms.GroupBox
+    Friend WithEvents Comb_scl As ComboBox
+    Public WithEvents Lbl_WR2 As Label
+    Public WithEvents Lbl_WR1 As Label
+    Public WithEvents CommonDialog1Save As SaveFileDialog
+    Public WithEvents CommonDialog1Open As OpenFileDialog
+    Public WithEvents ToolTip1 As ToolTip
+    Friend WithEvents Button16 As Button
+    Friend WithEvents Frm_clo1 As GroupBox
+    Friend WithEvents Text_cloL As TextBox
+    Friend WithEvents Frame1 As GroupBox
+    Friend WithEvents Opt_cloR As RadioButton
+    Friend WithEvents Opt_cloL As RadioButton
+    Friend WithEvents Opt_pit As RadioButton
+    Friend WithEvents Text_dvi As TextBox
+    Friend WithEvents Text_pit As TextBox
+    Friend WithEvents Opt_dvi As RadioButton
+    Friend WithEvents Text_WR As TextBox
+    Friend WithEvents Chk_WL As CheckBox
+    Friend WithEvents Chk_dWR As CheckBox
+    Friend WithEvents Chk_dWL As CheckBox
+    Friend WithEvents Chk_WR As CheckBox
+    Friend WithEvents Text_WL As TextBox
+    Friend WithEvents Fra_Suritu As GroupBox
+    Friend WithEvents Text_dWR2 As TextBox
+    Friend WithEvents Text_dWL2 As TextBox
+    Friend WithEvents Text_dWR1 As TextBox
+    Friend WithEvents Text_dWL1 As TextBox
+    Friend WithEvents Chk_NO2 As CheckBox
+    Friend WithEvents Text_NOtxt As TextBox
+    Friend WithEvents Text_NO As TextBox
+    Friend WithEvents Text_BL As TextBox
+    Friend WithEvents Chk_NO As CheckBox
+    Friend WithEvents Chk_BL As CheckBox
+End Class

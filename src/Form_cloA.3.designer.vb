@@ -1,0 +1,54 @@
+Partial Class Form_cloA
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Fra_line As System.Windows.Forms.GroupBox
+    Friend WithEvents Fra_mm As System.Windows.Forms.GroupBox
+    Friend WithEvents Opt_mdrw As System.Windows.Forms.RadioButton
+    Friend WithEvents Opt_mmdrw As System.Windows.Forms.RadioButton
+    Friend WithEvents Opt_CLFa As System.Windows.Forms.RadioButton
+    Friend WithEvents Opt_CLTr As System.Windows.Forms.RadioButton
+    Friend WithEvents Opt_sply As System.Windows.Forms.RadioButton
+    Friend WithEvents Opt_poly As System.Windows.Forms.RadioButton
+    Friend WithEvents Fra_Acad As System.Windows.Forms.GroupBox
+    Friend WithEvents Cmd_catTxt As System.Windows.Forms.Button
+    Friend WithEvents Fra_BL As System.Windows.Forms.GroupBox
+    Friend WithEvents Cmd_Save As System.Windows.Forms.Button
+    Friend WithEvents cmd_open As System.Windows.Forms.Button
+    Friend WithEvents Cmd_help As System.Windows.Forms.Button
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Lbl_R2 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Lbl_WL2 As System.Windows.Forms.Label
+    Friend WithEvents Lbl_WL1 As System.Windows.Forms.Label
+    Friend WithEvents Lbl_com As System.Windows.Forms.Label
+    Friend WithEvents Lbl_hist As System.Windows.Forms.Label
+    Friend WithEvents Text_Acad_1 As System.Windows.Forms.TextBox
+    Friend WithEvents Text_Acad_2 As System.Windows.Forms.TextBox
+    Friend WithEvents List_L As System.Windows.Forms.ListBox
+    Friend WithEvents List_kari As System.Windows.Forms.ListBox
+    Friend WithEvents List_txt As System.Windows.Forms.ListBox
+    Friend WithEvents Text_Acad_3 As System.Windows.Forms.TextBox
+    Friend WithEvents Fra_Var As System.Windows.Forms.GroupBox
+    Friend WithEvents Opt_2000 As System.Windows.Forms.RadioButton
+    Friend WithEvents Opt_R12 As System.Windows.Forms.RadioButton
+    Friend WithEvents Opt_Kousuri As System.Windows.Forms.RadioButton
+    Friend WithEvents Opt_Suritu As System.Windows.Forms.RadioButton
+    Friend WithEvents Text_cloR2 As System.Windows.Forms.TextBox
+    Friend WithEvents Text_cloA As System.Windows.Forms.TextBox
+    Friend WithEvents Text_cloR1 As System.Windows.Forms.TextBox
+    Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents ContextMenuStrip2 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents コピーStrip_2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 貼り付けStrip_2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator12 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 選択消去Strip_2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 全消去Strip_2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator13 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 行を挿入Strip_2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 行を削除Strip_2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DataGridView2 As System.Windows.Forms.DataGridView
+    Friend WithEvents ContextMenuStrip3 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents コピーStrip_3 As System.Windows.Forms.ToolStripMenuItem
+End Class

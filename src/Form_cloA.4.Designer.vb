@@ -1,0 +1,57 @@
+Partial Class Form_cloA
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents 貼り付けStrip_3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 選択消去Strip_3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 全消去Strip_3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents Frm_Side As System.Windows.Forms.GroupBox
+    Friend WithEvents Opt_BothSide As System.Windows.Forms.RadioButton
+    Friend WithEvents Opt_Side As System.Windows.Forms.RadioButton
+    Friend WithEvents Grp_Kihon As System.Windows.Forms.GroupBox
+    Friend WithEvents Text_cloA2 As System.Windows.Forms.TextBox
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Text_cloL2 As System.Windows.Forms.TextBox
+    Friend WithEvents Txt_StartIP As System.Windows.Forms.TextBox
+    Friend WithEvents Chk_IP As System.Windows.Forms.CheckBox
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents ファイルFToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 新規作成Menu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 開くMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents toolStripSeparator As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 名前を付けて保存Menu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 終了Menu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 編集EToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents コピーMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 貼り付けMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents toolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 選択消去Menu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 全消去Menu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ヘルプHToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents クロソイドのヘルプHMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NANKYUのホームページUMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents バージョン情報AMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Lbl_URLtxt As System.Windows.Forms.LinkLabel
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents Cmd_Cancel As System.Windows.Forms.Button
+    Friend WithEvents 座標プロットDToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents クロソイド作図Menu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator15 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents Text_cloRe As System.Windows.Forms.TextBox
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents Lbl_Re As System.Windows.Forms.Label
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Friend WithEvents Opt_No_R As System.Windows.Forms.RadioButton
+    Friend WithEvents Opt_No_L As System.Windows.Forms.RadioButton
+End Class
