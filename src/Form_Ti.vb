@@ -8,12 +8,13 @@ Public Class Form_Ti
     Private Sub Cmd_Run_Click(sender As System.Object, e As System.EventArgs) Handles Cmd_Run.Click
         ' Val reads the leading number, so "1.2.3" gives 1.2 and empty text gives 0. Values over
         ' 10000 (10 s) need confirmation.
-        Ti = Val(Combo_Ti.Text)
-        If Ti > 10000 Then
+        ' The wait is kept as it was when the user answers No.
+        If Val(Combo_Ti.Text) > 10000 Then
             If MsgBox("作図待機時間が大きすぎます。本当によろしいですか?", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Critical, MsgBoxStyle), "作図待機時間確認") = MsgBoxResult.No Then
                 Exit Sub
             End If
         End If
+        Ti = Val(Combo_Ti.Text)
         Me.Close()
         Form_cloA.TopMost = True
     End Sub

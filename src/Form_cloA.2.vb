@@ -283,7 +283,7 @@ L1:
         Call chkNO_list()
     End Sub
 
-    Private Sub Form_cloA_Load(eventSender As System.Object, eventArgs As System.EventArgs)
+    Private Sub Form_cloA_Load(eventSender As System.Object, eventArgs As System.EventArgs) Handles MyBase.Load
 
         Call pass_Siyo()
 
@@ -575,6 +575,13 @@ L1:
 
     Private Sub 全消去Strip_3_Click(sender As Object, e As EventArgs) Handles 全消去Strip_3.Click
         Call FormSet.Dele_menu(Nothing)
+    End Sub
+
+    ''' <summary>
+    ''' The right-clicked grid takes the focus, so the FormSet routines act on it.
+    ''' </summary>
+    Private Sub ContextMenuStrip_Opening(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles ContextMenuStrip2.Opening, ContextMenuStrip3.Opening
+        CType(sender, ContextMenuStrip).SourceControl.Focus()
     End Sub
 
   

@@ -462,8 +462,7 @@ L0:
                 If Opt_poly.Checked = True Then
                     SW.WriteLine("G02;" & "poly")
                 ElseIf Opt_sply.Checked = True Then
-                    ' The token carries a trailing period, so a reader must match "sply." exactly.
-                    SW.WriteLine("G02;" & "sply.")
+                    SW.WriteLine("G02;" & "sply")
                 End If
                 If Opt_CLTr.Checked = True Then
                     SW.WriteLine("G03;" & "CLTr")

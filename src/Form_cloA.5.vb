@@ -39,7 +39,7 @@ Partial Friend Class Form_cloA
             strIn = oStreamReader.readLine()  'ファイル読み込み
 
             'A01
-            If Left(strIn, 4) = "A01;" Then
+            If Strings.Left(strIn, 4) = "A01;" Then
                 ' Field 1 is the text between the first and second ";"; anything after that is
                 ' dropped. For example, "A01;12.5;x" sets 12.5.
                 strInCsv = strIn
@@ -48,49 +48,49 @@ Partial Friend Class Form_cloA
                 Text_cloA.Text = strInCsv
             End If
             'A02
-            If Left(strIn, 4) = "A02;" Then
+            If Strings.Left(strIn, 4) = "A02;" Then
                 strInCsv = strIn
                 strInArray1 = Split(strInCsv, ";")
                 strInCsv = strInArray1(1)
                 Text_cloR1.Text = strInCsv
             End If
             'A03
-            If Left(strIn, 4) = "A03;" Then
+            If Strings.Left(strIn, 4) = "A03;" Then
                 strInCsv = strIn
                 strInArray1 = Split(strInCsv, ";")
                 strInCsv = strInArray1(1)
                 Text_cloR2.Text = strInCsv
             End If
             'A04
-            If Left(strIn, 4) = "A04;" Then
+            If Strings.Left(strIn, 4) = "A04;" Then
                 strInCsv = strIn
                 strInArray1 = Split(strInCsv, ";")
                 strInCsv = strInArray1(1)
                 Text_cloL.Text = strInCsv
             End If
             'A05
-            If Left(strIn, 4) = "A05;" Then
+            If Strings.Left(strIn, 4) = "A05;" Then
                 strInCsv = strIn
                 strInArray1 = Split(strInCsv, ";")
                 strInCsv = strInArray1(1)
                 Text_cloA2.Text = strInCsv
             End If
             'A06
-            If Left(strIn, 4) = "A06;" Then
+            If Strings.Left(strIn, 4) = "A06;" Then
                 strInCsv = strIn
                 strInArray1 = Split(strInCsv, ";")
                 strInCsv = strInArray1(1)
                 Text_cloL2.Text = strInCsv
             End If
             'A07
-            If Left(strIn, 4) = "A07;" Then
+            If Strings.Left(strIn, 4) = "A07;" Then
                 strInCsv = strIn
                 strInArray1 = Split(strInCsv, ";")
                 strInCsv = strInArray1(1)
                 Text_cloRe.Text = strInCsv
             End If
             'B01
-            If Left(strIn, 4) = "B01;" Then
+            If Strings.Left(strIn, 4) = "B01;" Then
                 strInCsv = strIn
                 strInArray1 = Split(strInCsv, ";")
                 strInCsv = strInArray1(1)
@@ -103,7 +103,7 @@ Partial Friend Class Form_cloA
                 End Select
             End If
             'C01
-            If Left(strIn, 4) = "C01;" Then
+            If Strings.Left(strIn, 4) = "C01;" Then
                 strInCsv = strIn
                 strInArray1 = Split(strInCsv, ";")
                 strInCsv = strInArray1(1)
@@ -115,14 +115,14 @@ Partial Friend Class Form_cloA
                 End Select
             End If
             'C02
-            If Left(strIn, 4) = "C02;" Then
+            If Strings.Left(strIn, 4) = "C02;" Then
                 strInCsv = strIn
                 strInArray1 = Split(strInCsv, ";")
                 strInCsv = strInArray1(1)
                 Text_pit.Text = strInCsv
             End If
             'C03
-            If Left(strIn, 4) = "C03;" Then
+            If Strings.Left(strIn, 4) = "C03;" Then
                 strInCsv = strIn
                 strInArray1 = Split(strInCsv, ";")
                 strInCsv = strInArray1(1)
@@ -131,7 +131,7 @@ Partial Friend Class Form_cloA
 
 
             'D05
-            If Left(strIn, 4) = "D05;" Then
+            If Strings.Left(strIn, 4) = "D05;" Then
                 strInCsv = strIn
                 strInArray1 = Split(strInCsv, ";")
                 strInCsv = strInArray1(1)
@@ -144,21 +144,21 @@ Partial Friend Class Form_cloA
                 End Select
             End If
             'D06
-            If Left(strIn, 4) = "D06;" Then
+            If Strings.Left(strIn, 4) = "D06;" Then
                 strInCsv = strIn
                 strInArray1 = Split(strInCsv, ";")
                 strInCsv = strInArray1(1)
                 Text_dWL1.Text = strInCsv
             End If
             'D07
-            If Left(strIn, 4) = "D07;" Then
+            If Strings.Left(strIn, 4) = "D07;" Then
                 strInCsv = strIn
                 strInArray1 = Split(strInCsv, ";")
                 strInCsv = strInArray1(1)
                 Text_dWL2.Text = strInCsv
             End If
             'D08
-            If Left(strIn, 4) = "D08;" Then
+            If Strings.Left(strIn, 4) = "D08;" Then
                 strInCsv = strIn
                 strInArray1 = Split(strInCsv, ";")
                 strInCsv = strInArray1(1)
@@ -170,21 +170,21 @@ Partial Friend Class Form_cloA
                 End Select
             End If
             'D09
-            If Left(strIn, 4) = "D09;" Then
+            If Strings.Left(strIn, 4) = "D09;" Then
                 strInCsv = strIn
                 strInArray1 = Split(strInCsv, ";")
                 strInCsv = strInArray1(1)
                 Text_dWR1.Text = strInCsv
             End If
             'D10
-            If Left(strIn, 4) = "D10;" Then
+            If Strings.Left(strIn, 4) = "D10;" Then
                 strInCsv = strIn
                 strInArray1 = Split(strInCsv, ";")
                 strInCsv = strInArray1(1)
                 Text_dWR2.Text = strInCsv
             End If
             'D11
-            If Left(strIn, 4) = "D11;" Then
+            If Strings.Left(strIn, 4) = "D11;" Then
                 strInCsv = strIn
                 strInArray1 = Split(strInCsv, ";")
                 strInCsv = strInArray1(1)
@@ -198,7 +198,7 @@ Partial Friend Class Form_cloA
 
 
             'E01
-            If Left(strIn, 4) = "E01;" Then
+            If Strings.Left(strIn, 4) = "E01;" Then
                 strInCsv = strIn
                 strInArray1 = Split(strInCsv, ";")
                 strInCsv = strInArray1(1)
@@ -210,7 +210,7 @@ Partial Friend Class Form_cloA
                 End Select
             End If
             'E02
-            If Left(strIn, 4) = "E02;" Then
+            If Strings.Left(strIn, 4) = "E02;" Then
                 strInCsv = strIn
                 strInArray1 = Split(strInCsv, ";")
                 strInCsv = strInArray1(1)
@@ -222,28 +222,28 @@ Partial Friend Class Form_cloA
                 End Select
             End If
             'E04
-            If Left(strIn, 4) = "E04;" Then
+            If Strings.Left(strIn, 4) = "E04;" Then
                 strInCsv = strIn
                 strInArray1 = Split(strInCsv, ";")
                 strInCsv = strInArray1(1)
                 Text_BL.Text = strInCsv
             End If
             'E05
-            If Left(strIn, 4) = "E05;" Then
+            If Strings.Left(strIn, 4) = "E05;" Then
                 strInCsv = strIn
                 strInArray1 = Split(strInCsv, ";")
                 strInCsv = strInArray1(1)
                 Text_NO.Text = strInCsv
             End If
             'E06
-            If Left(strIn, 4) = "E06;" Then
+            If Strings.Left(strIn, 4) = "E06;" Then
                 strInCsv = strIn
                 strInArray1 = Split(strInCsv, ";")
                 strInCsv = strInArray1(1)
                 Text_NOtxt.Text = strInCsv
             End If
             'E07
-            If Left(strIn, 4) = "E07;" Then
+            If Strings.Left(strIn, 4) = "E07;" Then
                 strInCsv = strIn
                 strInArray1 = Split(strInCsv, ";")
                 strInCsv = strInArray1(1)
@@ -255,7 +255,7 @@ Partial Friend Class Form_cloA
                 End Select
             End If
             'E09
-            If Left(strIn, 4) = "E09;" Then
+            If Strings.Left(strIn, 4) = "E09;" Then
                 strInCsv = strIn
                 strInArray1 = Split(strInCsv, ";")
                 strInCsv = strInArray1(1)
@@ -267,7 +267,7 @@ Partial Friend Class Form_cloA
                 End Select
             End If
             'E13
-            If Left(strIn, 4) = "E13;" Then
+            If Strings.Left(strIn, 4) = "E13;" Then
                 strInCsv = strIn
                 strInArray1 = Split(strInCsv, ";")
                 strInCsv = strInArray1(1)
@@ -279,21 +279,21 @@ Partial Friend Class Form_cloA
                 End Select
             End If
             'E14
-            If Left(strIn, 4) = "E14;" Then
+            If Strings.Left(strIn, 4) = "E14;" Then
                 strInCsv = strIn
                 strInArray1 = Split(strInCsv, ";")
                 strInCsv = strInArray1(1)
                 Txt_SNoOff.Text = strInCsv
             End If
             'E15
-            If Left(strIn, 4) = "E15;" Then
+            If Strings.Left(strIn, 4) = "E15;" Then
                 strInCsv = strIn
                 strInArray1 = Split(strInCsv, ";")
                 strInCsv = strInArray1(1)
                 Cmb_MaruL.Text = strInCsv
             End If
             'E16
-            If Left(strIn, 4) = "E16;" Then
+            If Strings.Left(strIn, 4) = "E16;" Then
                 strInCsv = strIn
                 strInArray1 = Split(strInCsv, ";")
                 strInCsv = strInArray1(1)
@@ -305,7 +305,7 @@ Partial Friend Class Form_cloA
                 End Select
             End If
             'E17
-            If Left(strIn, 4) = "E17;" Then
+            If Strings.Left(strIn, 4) = "E17;" Then
                 strInCsv = strIn
                 strInArray1 = Split(strInCsv, ";")
                 strInCsv = strInArray1(1)
@@ -318,28 +318,28 @@ Partial Friend Class Form_cloA
                 End Select
             End If
             'E18
-            If Left(strIn, 4) = "E18;" Then
+            If Strings.Left(strIn, 4) = "E18;" Then
                 strInCsv = strIn
                 strInArray1 = Split(strInCsv, ";")
                 strInCsv = strInArray1(1)
                 Text_NOtxt_Off.Text = strInCsv
             End If
             'E19
-            If Left(strIn, 4) = "E19;" Then
+            If Strings.Left(strIn, 4) = "E19;" Then
                 strInCsv = strIn
                 strInArray1 = Split(strInCsv, ";")
                 strInCsv = strInArray1(1)
                 Cmb_MaruNo.Text = strInCsv
             End If
             'E20
-            If Left(strIn, 4) = "E20;" Then
+            If Strings.Left(strIn, 4) = "E20;" Then
                 strInCsv = strIn
                 strInArray1 = Split(strInCsv, ";")
                 strInCsv = strInArray1(1)
                 Txt_StartIP.Text = strInCsv
             End If
             'E21
-            If Left(strIn, 4) = "E21;" Then
+            If Strings.Left(strIn, 4) = "E21;" Then
                 strInCsv = strIn
                 strInArray1 = Split(strInCsv, ";")
                 strInCsv = strInArray1(1)
@@ -351,7 +351,7 @@ Partial Friend Class Form_cloA
                 End Select
             End If
             'E22
-            If Left(strIn, 4) = "E22;" Then
+            If Strings.Left(strIn, 4) = "E22;" Then
                 strInCsv = strIn
                 strInArray1 = Split(strInCsv, ";")
                 strInCsv = strInArray1(1)
@@ -363,14 +363,14 @@ Partial Friend Class Form_cloA
                 End Select
             End If
             'E23
-            If Left(strIn, 4) = "E23;" Then
+            If Strings.Left(strIn, 4) = "E23;" Then
                 strInCsv = strIn
                 strInArray1 = Split(strInCsv, ";")
                 strInCsv = strInArray1(1)
                 Txt_IPNo.Text = strInCsv
             End If
             'E24
-            If Left(strIn, 4) = "E24;" Then
+            If Strings.Left(strIn, 4) = "E24;" Then
                 strInCsv = strIn
                 strInArray1 = Split(strInCsv, ";")
                 strInCsv = strInArray1(1)
@@ -382,7 +382,7 @@ Partial Friend Class Form_cloA
                 End Select
             End If
             'E25
-            If Left(strIn, 4) = "E25;" Then
+            If Strings.Left(strIn, 4) = "E25;" Then
                 strInCsv = strIn
                 strInArray1 = Split(strInCsv, ";")
                 strInCsv = strInArray1(1)
@@ -390,7 +390,7 @@ Partial Friend Class Form_cloA
             End If
 
             'E26;TNo
-            If Left(strIn, 4) = "E26;" Then
+            If Strings.Left(strIn, 4) = "E26;" Then
                 strInCsv = strIn
                 strInArray1 = Split(strInCsv, ";")
                 strInCsv = strInArray1(1)
@@ -403,14 +403,14 @@ Partial Friend Class Form_cloA
             End If
 
             'E27
-            If Left(strIn, 4) = "E27;" Then
+            If Strings.Left(strIn, 4) = "E27;" Then
                 strInCsv = strIn
                 strInArray1 = Split(strInCsv, ";")
                 strInCsv = strInArray1(1)
                 Txt_No_Pitch.Text = strInCsv
             End If
             'E28
-            If Left(strIn, 4) = "E28;" Then
+            If Strings.Left(strIn, 4) = "E28;" Then
                 strInCsv = strIn
                 strInArray1 = Split(strInCsv, ";")
                 strInCsv = strInArray1(1)
@@ -422,7 +422,7 @@ Partial Friend Class Form_cloA
                 End Select
             End If
             'E29;余裕値
-            If Left(strIn, 4) = "E29;" Then
+            If Strings.Left(strIn, 4) = "E29;" Then
                 strInCsv = strIn
                 strInArray1 = Split(strInCsv, ";")
                 strInCsv = strInArray1(1)
@@ -435,7 +435,7 @@ Partial Friend Class Form_cloA
             End If
 
             'E30;
-            If Left(strIn, 4) = "E30;" Then
+            If Strings.Left(strIn, 4) = "E30;" Then
                 strInCsv = strIn
                 strInArray1 = Split(strInCsv, ";")
                 ' The E30 layout is tag;kind;control name;value. Field 2 names the control in
@@ -482,7 +482,7 @@ Partial Friend Class Form_cloA
             End If
 
             'F01
-            If Left(strIn, 4) = "F01;" Then
+            If Strings.Left(strIn, 4) = "F01;" Then
                 strInCsv = strIn
                 strInArray1 = Split(strInCsv, ";")
                 strInCsv = strInArray1(1)
@@ -501,7 +501,7 @@ Partial Friend Class Form_cloA
             End If
 
             'H01
-            If Left(strIn, 4) = "H01;" Then
+            If Strings.Left(strIn, 4) = "H01;" Then
                 strInCsv = strIn
                 strInArray1 = Split(strInCsv, ";")
                 strInCsv = strInArray1(1)
@@ -518,7 +518,7 @@ Partial Friend Class Form_cloA
             End If
 
             'G01
-            If Left(strIn, 4) = "G01;" Then
+            If Strings.Left(strIn, 4) = "G01;" Then
                 strInCsv = strIn
                 strInArray1 = Split(strInCsv, ";")
                 strInCsv = strInArray1(1)
@@ -530,7 +530,7 @@ Partial Friend Class Form_cloA
                 End Select
             End If
             'G02
-            If Left(strIn, 4) = "G02;" Then
+            If Strings.Left(strIn, 4) = "G02;" Then
                 strInCsv = strIn
                 strInArray1 = Split(strInCsv, ";")
                 strInCsv = strInArray1(1)
@@ -542,7 +542,7 @@ Partial Friend Class Form_cloA
                 End Select
             End If
             'G03
-            If Left(strIn, 4) = "G03;" Then
+            If Strings.Left(strIn, 4) = "G03;" Then
                 strInCsv = strIn
                 strInArray1 = Split(strInCsv, ";")
                 strInCsv = strInArray1(1)
@@ -556,7 +556,7 @@ Partial Friend Class Form_cloA
 
 
             'G04;
-            If Left(strIn, 4) = "G04;" Then
+            If Strings.Left(strIn, 4) = "G04;" Then
                 strInCsv = strIn
                 strInArray1 = Split(strInCsv, ";")
                 strInCsv = strInArray1(1)
@@ -564,7 +564,7 @@ Partial Friend Class Form_cloA
             End If
 
             'G05
-            If Left(strIn, 4) = "G05;" Then
+            If Strings.Left(strIn, 4) = "G05;" Then
                 strInCsv = strIn
                 strInArray1 = Split(strInCsv, ";")
                 strInCsv = strInArray1(1)
@@ -577,7 +577,7 @@ Partial Friend Class Form_cloA
             End If
 
             'G06
-            If Left(strIn, 4) = "G06;" Then
+            If Strings.Left(strIn, 4) = "G06;" Then
                 strInCsv = strIn
                 strInArray1 = Split(strInCsv, ";")
                 strInCsv = strInArray1(1)

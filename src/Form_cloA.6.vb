@@ -196,10 +196,11 @@ Partial Class Form_cloA
 
         For i As Integer = (rIndex - rCount) + 1 To rIndex
 
-            ' InsertCopy takes row 0 as the template, and i runs from rIndex - rCount + 1 to
+            ' An empty row from the row template is inserted at each i (Mono's InsertCopy would put
+            ' the copied row into the first cell as its value), and i runs from rIndex - rCount + 1 to
             ' rIndex, so rCount rows are inserted ending at the current row, whichever rows are
             ' actually selected. For example, rIndex 5 and rCount 3 insert at 3, 4 and 5.
-            Grid.Rows.InsertCopy(0, i)
+            Grid.Rows.Insert(i, 1)
         Next
     End Sub '// 行の挿入　END
 
@@ -365,7 +366,7 @@ ERR05:
     '«個別処理»　作図
     '=================================================================
 
-    Private Sub 座標プロットMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles クロソイド作図Menu.Click
+    Private Sub 座標プロットMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles クロソイド作図Menu.Click, Cmd_catTxt.Click
 
 
         Draw_Closoid()

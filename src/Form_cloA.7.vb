@@ -435,13 +435,13 @@ End Sub
         TopMost = True
     End Sub
 
-    Private Sub 作図待機時間TToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub 作図待機時間TToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 作図待機時間TToolStripMenuItem.Click
         TopMost = False
         Form_Ti.Show()
 
     End Sub
 
-    Private Sub Form_cloA_FormClosed(sender As System.Object, e As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub Form_cloA_FormClosed(sender As System.Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         ACAD_Kaiho(True)
     End Sub
 

@@ -11,7 +11,7 @@ Class clo_calc
         Xo = X
     End Function
     Function Yo(ByVal L As Single, ByVal R As Single) As Double
-        Dim Y As Double = ((L ^ 2) / (6 * R)) * (1 - ((L / (R)) ^ 2) / 56 + ((L / (R)) ^ 4) / 7400 - ((L / (R)) ^ 6) / 1612800)
+        Dim Y As Double = ((L ^ 2) / (6 * R)) * (1 - ((L / (R)) ^ 2) / 56 + ((L / (R)) ^ 4) / 7040 - ((L / (R)) ^ 6) / 1612800)
         Yo = Y
     End Function
     Function Xn(ByVal L As Single, ByVal a As Single) As Double
@@ -23,7 +23,7 @@ Class clo_calc
     End Function
     Function Yn(ByVal L As Single, ByVal a As Single) As Double
         R = ((a ^ 2) / (L))
-        Dim Y As Double = ((L ^ 2) / (6 * R)) * (1 - ((L / (R)) ^ 2) / 56 + ((L / (R)) ^ 4) / 7400 - ((L / (R)) ^ 6) / 1612800)
+        Dim Y As Double = ((L ^ 2) / (6 * R)) * (1 - ((L / (R)) ^ 2) / 56 + ((L / (R)) ^ 4) / 7040 - ((L / (R)) ^ 6) / 1612800)
         Yn = Y
     End Function
     Function τrg(ByVal L As Single, ByVal a As Single) As Double
@@ -101,14 +101,14 @@ Class clo_calc
             L2 = L1 + L
             R2 = ((a ^ 2) / (L2))
             Y1 = 0
-            Y2 = ((L2 ^ 2) / (6 * R2)) * (1 - ((L2 / (R2)) ^ 2) / 56 + ((L2 / (R2)) ^ 4) / 7400 - ((L2 / (R2)) ^ 6) / 1612800)
+            Y2 = ((L2 ^ 2) / (6 * R2)) * (1 - ((L2 / (R2)) ^ 2) / 56 + ((L2 / (R2)) ^ 4) / 7040 - ((L2 / (R2)) ^ 6) / 1612800)
             dY = Y2 - Y1
         ElseIf R1 > R2 Then
             L1 = ((a ^ 2) / (R1))
             L2 = L1 + L
             R2 = ((a ^ 2) / (L2))
-            Y1 = ((L1 ^ 2) / (6 * R1)) * (1 - ((L1 / (R1)) ^ 2) / 56 + ((L1 / (R1)) ^ 4) / 7400 - ((L1 / (R1)) ^ 6) / 1612800)
-            Y2 = ((L2 ^ 2) / (6 * R2)) * (1 - ((L2 / (R2)) ^ 2) / 56 + ((L2 / (R2)) ^ 4) / 7400 - ((L2 / (R2)) ^ 6) / 1612800)
+            Y1 = ((L1 ^ 2) / (6 * R1)) * (1 - ((L1 / (R1)) ^ 2) / 56 + ((L1 / (R1)) ^ 4) / 7040 - ((L1 / (R1)) ^ 6) / 1612800)
+            Y2 = ((L2 ^ 2) / (6 * R2)) * (1 - ((L2 / (R2)) ^ 2) / 56 + ((L2 / (R2)) ^ 4) / 7040 - ((L2 / (R2)) ^ 6) / 1612800)
             dY = Y2 - Y1
 
         End If
