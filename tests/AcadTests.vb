@@ -34,20 +34,25 @@ Public Class AcadTests
     <Fact>
     Sub AutoCADIsKeptUntilReleasedAndNeedsADrawing()
         Dim Titles = App.Answer(Sub()
-                                    clo_main_VBA.ACAD_Kaiho(True)
-                                    Dim First = clo_main_VBA.GetAcad()
-                                    Assert.NotNull(First)
-                                    Assert.Same(First, clo_main_VBA.GetAcad())
-                                    Assert.NotNull(clo_main_VBA.GetActiveDocument())
-                                    Assert.Equal("Drawing1.dwg", clo_main_VBA.GetDWGName())
-                                    clo_main_VBA.ACAD_Kaiho(True)
-                                    Dim Second = clo_main_VBA.GetAcad()
-                                    Assert.NotSame(First, Second)
-                                    Second.ActiveDocument = Nothing
-                                    Assert.Null(clo_main_VBA.GetActiveDocument())
-                                    App.F.TabControl1.SelectedTab = App.F.TabPage3
-                                    App.F.Button10.PerformClick()
-                                    clo_main_VBA.ACAD_Kaiho(True)
+                                    Try
+                                        clo_main_VBA.ACAD_Kaiho(True)
+                                        Dim First = clo_main_VBA.GetAcad()
+                                        Assert.NotNull(First)
+                                        Assert.Same(First, clo_main_VBA.GetAcad())
+                                        Assert.NotNull(clo_main_VBA.GetActiveDocument())
+                                        Assert.Equal("Drawing1.dwg", clo_main_VBA.GetDWGName())
+                                        clo_main_VBA.ACAD_Kaiho(True)
+                                        Dim Second = clo_main_VBA.GetAcad()
+                                        Assert.NotSame(First, Second)
+                                        Second.ActiveDocument = Nothing
+                                        Assert.Null(clo_main_VBA.GetActiveDocument())
+                                        App.F.TabControl1.SelectedTab = App.F.TabPage3
+                                        App.F.Button10.PerformClick()
+                                        GetType(Form).GetMethod("OnFormClosed", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(App.F, {New FormClosedEventArgs(CloseReason.UserClosing)})
+                                        Assert.Null(clo_main_VBA.AcadApp)
+                                    Finally
+                                        clo_main_VBA.ACAD_Kaiho(True)
+                                    End Try
                                 End Sub, DialogResult.Yes)
         Assert.Equal({"図面の確認", "図面の確認"}, Titles)
     End Sub

@@ -46,7 +46,7 @@ Public Class DrawTests
                              F.Opt_mmdrw.Checked = True
                              F.Chk_IP.Checked = True
                          End Sub, ByMenu:=True)
-        Near(97528.8, -16371.4, Pts(Kind(Lines, "LWPOLYLINE").Single).Last, 0.1)
+        Near(97528.8, -16371.4, Pts(Kind(Lines, "LWPOLYLINE").Single).Last, 0.05)
         Dim IP = Kind(Lines, "TEXT").Single
         Near(67561, 0, Pts(IP)(0), 1)
         Assert.Equal(1250, Value(IP, "height"))

@@ -266,11 +266,16 @@ Public Class WindowTests
             Dim Titles = App.Answer(Sub() App.F.新規作成Menu.PerformClick(), DialogResult.Yes)
             Assert.Equal({"新規作成の確認"}, Titles)
             App.Run(Sub() Assert.NotEqual(Saved, State()))
-            App.Answer(Sub() App.F.cmd_open.PerformClick(), OnModal:=App.FileDialogWith(Path))
-            App.Run(Sub()
-                        Assert.Equal(Saved, State())
-                        Assert.Equal("500", ProgMy.MyProject.Forms.Form_Ti.Combo_Ti.Text)
-                    End Sub)
+            For Each ByMenu In {True, False}
+                App.Answer(Sub() App.Reset())
+                App.Answer(Sub()
+                               If ByMenu Then App.F.開くMenu.PerformClick() Else App.F.cmd_open.PerformClick()
+                           End Sub, OnModal:=App.FileDialogWith(Path))
+                App.Run(Sub()
+                            Assert.Equal(Saved, State())
+                            Assert.Equal("500", ProgMy.MyProject.Forms.Form_Ti.Combo_Ti.Text)
+                        End Sub)
+            Next
         Finally
             File.Delete(Path)
         End Try
