@@ -169,8 +169,8 @@ Partial Friend Class Form_cloA
 
     Private Sub Cmd_help_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Cmd_help.Click
         ' The help file must sit beside the executable in StartupPath. A missing file makes
-        ' Process.Start throw, and this handler does not catch it.
-        System.Diagnostics.Process.Start(System.Windows.Forms.Application.StartupPath & "\" & "クロソイド曲線作図.chm")
+        ' Start_Doc throw, and this handler does not catch it.
+        Start_Doc(System.Windows.Forms.Application.StartupPath & "\" & "クロソイド曲線作図.chm")
     End Sub
     Private Sub cmd_open_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmd_open.Click
         With CommonDialog1Open

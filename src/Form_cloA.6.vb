@@ -231,7 +231,7 @@ Partial Class Form_cloA
 #Region "ﾒﾆｭｰ処理　ｸﾛｿｲﾄﾞヘルプ"
     Private Sub クロソイドのヘルプHMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles クロソイドのヘルプHMenu.Click
         ' The help file must sit in the program's own folder.
-        System.Diagnostics.Process.Start(Application.StartupPath & "\クロソイド曲線作図.chm")
+        Start_Doc(Application.StartupPath & "\クロソイド曲線作図.chm")
 
     End Sub
 
@@ -239,7 +239,7 @@ Partial Class Form_cloA
 #Region "ﾒﾆｭｰ処理　HP"
 
     Private Sub NANKYUのホームページUMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NANKYUのホームページUMenu.Click
-        Process.Start("http://www.vendor-site.example/")
+        Start_Doc("http://www.vendor-site.example/")
 
     End Sub
 
@@ -250,7 +250,7 @@ Partial Class Form_cloA
         'クリックされたことにする
         Lbl_URLtxt.LinkVisited = True
         '既定のブラウザで指定されたサイトを表示する
-        Process.Start("http://www.vendor-site.example/")
+        Start_Doc("http://www.vendor-site.example/")
     End Sub
 
 #End Region

@@ -21,6 +21,18 @@ Module clo_main_VBA
     Public AcadApp As Object
     Public Adoc As Object
 
+    ''' <summary>
+    ''' ファイルや URL をシステムの既定のアプリで開きます。Mono の Process.Start は文書を開けない
+    ''' (Win32Exception) ので、その時は xdg-open に渡します。
+    ''' </summary>
+    Public Sub Start_Doc(ByVal Doc As String)
+        Try
+            Process.Start(Doc)
+        Catch ex As System.ComponentModel.Win32Exception
+            Process.Start("xdg-open", """" & Doc.Replace("\"c, IO.Path.DirectorySeparatorChar) & """")
+        End Try
+    End Sub
+
 #Region "曲線長"
     ''' <summary>
     ''' クロソイド要素1の曲線長 (A で R1 から R2 まで、R1 = 0 は直線から)。

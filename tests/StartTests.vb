@@ -35,6 +35,32 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Sub HelpHandsTheHelpFileToTheViewer()
+        Dim Dir = IO.Path.Combine(IO.Path.GetTempPath(), "viewer_" & Guid.NewGuid.ToString("N"))
+        Dim Got = IO.Path.Combine(Dir, "opened")
+        Dim OldPath = Environment.GetEnvironmentVariable("PATH")
+        IO.Directory.CreateDirectory(Dir)
+        IO.File.WriteAllText(IO.Path.Combine(Dir, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" > '" & Got & "'" & vbLf)
+        Process.Start("chmod", "+x " & IO.Path.Combine(Dir, "xdg-open")).WaitForExit()
+        Environment.SetEnvironmentVariable("PATH", Dir & ":" & OldPath)
+        Try
+            Dim Help As String = Nothing
+            App.Run(Sub()
+                        App.F.クロソイドのヘルプHMenu.PerformClick()
+                        Help = IO.Path.Combine(Application.StartupPath, "クロソイド曲線作図.chm")
+                    End Sub)
+            For i = 1 To 100
+                If IO.File.Exists(Got) AndAlso IO.File.ReadAllText(Got) <> "" Then Exit For
+                Threading.Thread.Sleep(100)
+            Next
+            Assert.Equal(Help, IO.File.ReadAllText(Got).Trim())
+        Finally
+            Environment.SetEnvironmentVariable("PATH", OldPath)
+            IO.Directory.Delete(Dir, True)
+        End Try
+    End Sub
+
+    <Fact>
     Sub VersionInformationShowsTheVersion()
         App.Run(Sub()
                     App.F.バージョン情報AMenu.PerformClick()
