@@ -130,6 +130,7 @@ Module clo_main_VBA
         With Form_cloA
             Dim Lmax As Double = Clo_Len1()
             If .Opt_BothSide.Checked Then Lmax += Clo_Len2()
+            Lmax = Math.Round(Lmax, 3)   '曲線長の表示と同じ桁
             Get_DGV_DataStr(.DataGridView1, Get_DGV_EndRow2(.DataGridView1, 0), 0, Kyori)
             For i As Integer = 0 To UBound(Kyori)
                 If Not IsNumeric(Kyori(i)) OrElse Val(Kyori(i)) < 0 OrElse Val(Kyori(i)) > Lmax Then

@@ -86,7 +86,7 @@ Public Class WindowTests
                                   F.Text_cloR1.Text = "400" : F.Text_cloR2.Text = "200" : F.Text_cloRe.Text = "300"
                                   F.Chk_TNo.Checked = True
                                   F.DataGridView1.Rows(0).SetValues("0.000", "BP")
-                                  F.DataGridView1.Rows(1).SetValues("41.666", "EP")
+                                  F.DataGridView1.Rows(1).SetValues("41.667", "EP")
                                   F.DataGridView2.Rows(0).SetValues(True, "3.000", False, Nothing)
                                   F.DataGridView2.Rows(1).SetValues("FALSE", Nothing, "TRUE", "2.000")
                                   F.Cmd_catTxt.PerformClick()
