@@ -79,10 +79,6 @@ Friend Class App
         End Get
     End Property
 
-    Public Shared Function Run(Of T)(F As Func(Of T)) As T
-        Return Main.Invoke(F)
-    End Function
-
     Public Shared Sub Run(A As Action)
         Main.Invoke(A)
     End Sub
