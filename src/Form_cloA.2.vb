@@ -85,17 +85,21 @@ Partial Friend Class Form_cloA
 
         ' In pitch mode itemp becomes the number of whole pitch steps along the longer clothoid
         ' length. Example: lengths 105 and 60 with pitch 10 give Int(10.5) = 10 and Int(6) = 6, so
-        ' itemp = 10.
+        ' itemp = 10. The unused division count is set to 0.
         If Opt_pit.Checked = True And itemp > 0 Then
             itemp2 = Val(Text_cloL2.Text) / Val(Text_pit.Text)
             itemp = Val(Text_cloL.Text) / Val(Text_pit.Text)
             itemp = Int(itemp)
             itemp2 = Int(itemp2)
             If itemp2 > itemp Then itemp = itemp2
+            itemp1 = 0
         End If
 
+        ' In division mode itemp becomes the division count, so the unused pitch value is not
+        ' counted.
         If Opt_dvi.Checked = True And itemp1 >= 2 Then
             itemp1 = Val(Text_dvi.Text)
+            itemp = itemp1
         End If
 
         '入力個数のチェック
@@ -110,8 +114,8 @@ Partial Friend Class Form_cloA
                     No_List_Cnt += 1
                 End If
             Next j
-            ' icnt is built from itemp, the pitch step count, not the division count. The 200
-            ' limits further down use this total.
+            ' icnt is built from itemp, the pitch step count or the division count. The 200 limits
+            ' further down use this total.
             icnt = itemp + No_List_Cnt
         End With
 
@@ -249,8 +253,7 @@ Partial Friend Class Form_cloA
             End If
         End If
 
-        ' A spacing of exactly 1 is also rejected, since the test is <= 1.
-        If Chk_No_Pitch.CheckState = CheckState.Checked And Val(Txt_No_Pitch.Text) <= 1 Then
+        If Chk_No_Pitch.CheckState = CheckState.Checked And Val(Txt_No_Pitch.Text) < 1 Then
             Beep()
             MsgBox("測点間隔が小さすぎます。(1m以上)", MsgBoxStyle.Critical, "測点間隔の確認")
             Chek_1 = 1
@@ -299,7 +302,9 @@ L1:
 
         ' Sizes below are designed for 120 DPI and scaled by this factor. Example: at 96 DPI the
         ' factor is 0.8, so a 100-wide column becomes 80.
-        itemp = Panel2.CreateGraphics().DpiX / 120
+        Using G As Graphics = Panel2.CreateGraphics()
+            itemp = G.DpiX / 120
+        End Using
 
         DataGridView1.ContextMenuStrip = ContextMenuStrip2
         DataGridView2.ContextMenuStrip = ContextMenuStrip3

@@ -224,10 +224,10 @@ L0:
             Dim encSjis As System.Text.Encoding
             ' テキストファイル書込みオブジェクトＳｗを定義
             encSjis = System.Text.Encoding.GetEncoding("Shift_JIS")
-            ' Opening with append False empties an existing file at once. This line is outside the
-            ' Try, so a failure to open is not caught here and setErr1 is not reset. Text is
-            ' written in Shift_JIS, where characters it cannot encode are replaced.
-            Dim SW As New System.IO.StreamWriter(FileName, False, encSjis)
+            ' Opening with append False empties an existing file at once. It is opened inside the
+            ' Try, so a file that cannot be written ends in the Catch. Text is written in
+            ' Shift_JIS, where characters it cannot encode are replaced.
+            Dim SW As System.IO.StreamWriter = Nothing
             ' oj is untyped, so oj.Name is resolved at run time for any kind of control in the
             ' group.
             Dim oj
@@ -236,6 +236,7 @@ L0:
             ' OK button.
             setErr1 = 0
             Try
+                SW = New System.IO.StreamWriter(FileName, False, encSjis)
                 SW.WriteLine("//" & "このファイルはクロソイド作図のデータ保存ファイルです。" & "//")
                 SW.WriteLine("by_EXAMPLEWORKS")
                 SW.WriteLine("//////////////////////////////////////////////////////////")
@@ -489,7 +490,7 @@ L0:
                       "ご迷惑をおかけして申し訳ございません。エラー「setErr1」", MsgBoxStyle.Question, "エラーが発生しました")
                 Exit Sub
             Finally
-                SW.Close()
+                If SW IsNot Nothing Then SW.Close()
             End Try
         End If
     End Sub

@@ -617,7 +617,8 @@ Partial Friend Class Form_cloA
 Err_Exit2:          'エラー発生時処理後、呼び出し元に返る
 
         ' Reached only through On Error. The message box has just an OK button, so setErr2 ends up
-        ' as OK (1).
+        ' as OK (1). The file is closed if it was opened.
+        If oStreamReader IsNot Nothing Then oStreamReader.Close()
         Beep()
         setErr2 = MsgBox("予期せぬエラーが発生しました、データ読込みを中断します。" & vbCr & "ご迷惑をおかけして申し訳ございません。エラー「setErr2」",
                         MsgBoxStyle.Question, "エラーが発生しました")

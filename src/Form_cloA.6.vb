@@ -31,11 +31,12 @@ Partial Class Form_cloA
             Dim cIndex As Integer = .CurrentCell.ColumnIndex
 
             '//クリップボードの文字列を行ごとの配列にする
+            ' A spreadsheet block ends with vbCrLf, which would add one more, empty, line to buf.
+            If Strings.Right(tText, 2) = vbCrLf Then tText = Strings.Left(tText, Len(tText) - 2)
             Dim buf() As String = Split(tText, vbCrLf)
             '//貼り付けるデータグリッドにコピーした行数と同じ行数を追加
             Dim rLen As Integer = buf.Length
-            ' The grid only grows. Pasting 3 lines at rIndex 5 into 6 rows sets RowCount to 8. A
-            ' trailing vbCrLf adds one more, empty, line to buf.
+            ' The grid only grows. Pasting 3 lines at rIndex 5 into 6 rows sets RowCount to 8.
             If rMax < rIndex + rLen Then
                 Grid.RowCount = rIndex + rLen
             End If
@@ -79,8 +80,9 @@ Partial Class Form_cloA
                                 If IsNumeric(tmp(c)) Then
                                     ' IsNumeric must pass first. The value is then stored as text
                                     ' with three decimals, so "12.3" becomes "12.300" and
-                                    ' "12.3456" becomes "12.346".
-                                    .Item(cIndex + c, rIndex + r).Value = Format(Val(tmp(c)), "0.000")
+                                    ' "12.3456" becomes "12.346". CDbl reads what IsNumeric
+                                    ' accepts, "1,234.5" included.
+                                    .Item(cIndex + c, rIndex + r).Value = Format(CDbl(tmp(c)), "0.000")
                                 Else
                                     Beep()
                                     MsgBox("追加距離に、基準外の値を貼り付けようとしています。", vbOKOnly)
@@ -97,7 +99,7 @@ Partial Class Form_cloA
                                 ' c, not the position within the pasted block.
                                 Case 1, 3 '幅員
                                     If IsNumeric(tmp(c)) Then
-                                        .Item(cIndex + c, rIndex + r).Value = Format(Val(tmp(c)), "0.000")
+                                        .Item(cIndex + c, rIndex + r).Value = Format(CDbl(tmp(c)), "0.000")
                                     Else
                                         Beep()
                                         MsgBox("幅員に、基準外の値を貼り付けようとしています。", vbOKOnly)
@@ -193,13 +195,18 @@ Partial Class Form_cloA
         End If
 
         '//選択している行の上に行を挿入
+        ' The current row is the first or the last selected row, by the way the selection was
+        ' dragged, so the rows go above the topmost selected row.
+        For Each sRow As DataGridViewRow In Grid.SelectedRows
+            If sRow.Index < rIndex Then rIndex = sRow.Index
+        Next
 
-        For i As Integer = (rIndex - rCount) + 1 To rIndex
+        For i As Integer = rIndex To rIndex + rCount - 1
 
             ' An empty row from the row template is inserted at each i (Mono's InsertCopy would put
-            ' the copied row into the first cell as its value), and i runs from rIndex - rCount + 1 to
-            ' rIndex, so rCount rows are inserted ending at the current row, whichever rows are
-            ' actually selected. For example, rIndex 5 and rCount 3 insert at 3, 4 and 5.
+            ' the copied row into the first cell as its value), and i runs from rIndex to
+            ' rIndex + rCount - 1, so rCount rows are inserted from the topmost selected row. For
+            ' example, rows 3 to 5 selected insert at 3, 4 and 5.
             Grid.Rows.Insert(i, 1)
         Next
     End Sub '// 行の挿入　END

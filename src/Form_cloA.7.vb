@@ -416,10 +416,14 @@ End Sub
             ' Clears TopMost so the CAD window can come to the front while layers are read.
             TopMost = False '最前面表示を解除
             ACAD_Activate()
-            ' The undo marks group whatever Extra_Gaso does in the drawing into one undo step.
+            ' The undo marks group whatever Extra_Gaso does in the drawing into one undo step, and
+            ' the mark is ended even when Extra_Gaso fails.
             Adoc.StartUndoMark()
-            Call Extra_Gaso()
-            Adoc.EndUndoMark()
+            Try
+                Call Extra_Gaso()
+            Finally
+                Adoc.EndUndoMark()
+            End Try
 
         Catch ex As Exception
             Beep()

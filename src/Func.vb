@@ -293,7 +293,7 @@ Module Func
         Dim FootX As Double
         Dim FootY As Double
         Dim B As Double
-        Dim Ret As Double
+        Dim Ret
         'ｂを３目の確認戻り値として登録しておく
 
         L = Math.Sqrt((x2 - X1) ^ 2 + (y2 - Y1) ^ 2)
@@ -687,11 +687,11 @@ Module Func
                                   ByVal CheckColumn As Integer)
         Dim RowCT As Integer = DGV.RowCount
         Dim Idx As Integer
-        Dim EndRow As Integer = 0
+        Dim EndRow As Integer = RowCT
 
         ' This stops at the first null or blank cell in CheckColumn and returns the row before it,
-        ' so rows after a gap are not counted.
-        For Idx = 0 To RowCT
+        ' so rows after a gap are not counted. With no blank cell it returns the last row.
+        For Idx = 0 To RowCT - 1
             If IsDBNull(DGV.Item(CheckColumn, Idx).Value) = True OrElse
                  String.IsNullOrWhiteSpace(DGV.Item(CheckColumn, Idx).Value) Then
                 EndRow = Idx
@@ -713,9 +713,9 @@ Module Func
     Public Function Get_DGV_EndRow2(ByVal DGV As DataGridView, ByVal CheckColumn As Integer)
         Dim RowCT As Integer = DGV.RowCount
         Dim Idx As Integer
-        Dim EndRow As Integer = 0
+        Dim EndRow As Integer = RowCT
 
-        For Idx = 0 To RowCT
+        For Idx = 0 To RowCT - 1
             If IsDBNull(DGV.Item(CheckColumn, Idx).Value) = True OrElse
                      String.IsNullOrWhiteSpace(DGV.Item(CheckColumn, Idx).Value) Then
                 EndRow = Idx

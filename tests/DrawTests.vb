@@ -164,6 +164,17 @@ Public Class DrawTests
         Near(0, -10, Pts(Kind(Lines, "TEXT")(0))(0))
     End Sub
 
+    ''' <summary>
+    ''' The last row with data, in a grid without the new row whose column is filled to its end.
+    ''' </summary>
+    <Fact>
+    Sub LastDataRowOfAFullGrid()
+        Dim G As New DataGridView With {.AllowUserToAddRows = False, .ColumnCount = 1, .RowCount = 2}
+        G.Item(0, 0).Value = "1"
+        G.Item(0, 1).Value = "2"
+        Assert.Equal({1, 1}, {CInt(Func.Get_DGV_EndRow(G, 0)), CInt(Func.Get_DGV_EndRow2(G, 0))})
+    End Sub
+
     <Fact>
     Sub IntersectionPointWithItsNameMarkAndLines()
         Dim Lines = Draw(Sub(F)

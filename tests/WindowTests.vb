@@ -34,7 +34,8 @@ Public Class WindowTests
     End Sub
 
     ''' <summary>
-    ''' Each check stops 作図 with its message, puts the focus on the field at fault and draws nothing.
+    ''' Each check stops 作図 with its message, puts the focus on the field at fault (where it names one)
+    ''' and draws nothing.
     ''' </summary>
     <Theory>
     <InlineData("R1 below R2", "曲線半径の確認", "Text_cloR1")>
@@ -48,6 +49,7 @@ Public Class WindowTests
     <InlineData("added station without name", "追加測点の確認", "DataGridView1")>
     <InlineData("left width missing", "左幅員の確認", "DataGridView2")>
     <InlineData("right width zero", "右幅員の確認", "DataGridView2")>
+    <InlineData("division count with names over the limit", "MKcloArc3REG", Nothing)>
     Sub EachCheckStopsABadInput(Fault As String, Title As String, Field As String)
         Dim Focused As String = ""
         Dim Titles As List(Of String) = Nothing
@@ -67,13 +69,14 @@ Public Class WindowTests
                                       Case "added station without name" : F.Chk_TNo.Checked = True : F.DataGridView1.Rows(0).SetValues("50.000", Nothing)
                                       Case "left width missing" : F.DataGridView2.Rows(0).SetValues(True, Nothing, False, Nothing)
                                       Case "right width zero" : F.DataGridView2.Rows(1).SetValues("False", "3.000", "True", "0.000")
+                                      Case "division count with names over the limit" : F.Opt_dvi.Checked = True : F.Text_dvi.Text = "250" : F.Chk_NO.Checked = True
                                   End Select
                                   F.Cmd_catTxt.PerformClick()
-                                  Focused = F.ActiveControl.Name
+                                  If Field IsNot Nothing Then Focused = F.ActiveControl.Name
                               End Sub, Titles)
         Assert.Equal({Title}, Titles)
         Assert.Empty(Lines)
-        Assert.Equal(Field, Focused)
+        If Field IsNot Nothing Then Assert.Equal(Field, Focused)
     End Sub
 
     <Fact>
@@ -114,6 +117,11 @@ Public Class WindowTests
                     F.選択消去Menu.PerformClick()
                     Assert.Equal("", F.DataGridView1.Item(0, 3).Value)
                     Assert.Equal("3.000", F.DataGridView2.Item(1, 0).Value)
+                    '表計算ソフトの範囲は改行で終わり、数値は桁区切りを持つ
+                    Clipboard.SetText("1,234.5" & vbTab & "P7" & vbCrLf)
+                    F.DataGridView1.CurrentCell = F.DataGridView1.Item(0, 5)
+                    F.貼り付けMenu.PerformClick()
+                    Assert.Equal({"1234.500", "P7"}, {F.DataGridView1.Item(0, 5).Value, F.DataGridView1.Item(1, 5).Value})
                 End Sub)
         Assert.Empty(Titles)
     End Sub
@@ -186,6 +194,13 @@ Public Class WindowTests
                     App.RightClick(G)
                     F.行を削除Strip_2.PerformClick()
                     Assert.Equal({"1", "2", "3"}, Enumerable.Range(0, 3).Select(Function(i) G.Item(0, i).Value))
+                    '上から下へドラッグした選択: 現在行は先頭の行
+                    G.ClearSelection()
+                    G.CurrentCell = G.Item(0, 0)
+                    G.Rows(0).Selected = True : G.Rows(1).Selected = True
+                    App.RightClick(G)
+                    F.行を挿入Strip_2.PerformClick()
+                    Assert.Equal({Nothing, Nothing, "1", "2", "3"}, Enumerable.Range(0, 5).Select(Function(i) G.Item(0, i).Value))
                 End Sub)
         Assert.Empty(Titles)
     End Sub
