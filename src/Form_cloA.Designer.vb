@@ -216,7 +216,7 @@ Partial Class Form_cloA
         全消去Menu = New ToolStripMenuItem
         ToolStripSeparator5 = New ToolStripSeparator
         ToolStripSeparator6 = New ToolStripSeparator
-        座標プロットDToolStripMenuItem = New ToolStripMenuItem
+        作図DToolStripMenuItem = New ToolStripMenuItem
         ToolStripSeparator8 = New ToolStripSeparator
         クロソイド作図Menu = New ToolStripMenuItem
         ToolStripSeparator15 = New ToolStripSeparator
@@ -1957,7 +1957,7 @@ Partial Class Form_cloA
         'ContextMenuStrip3
         '
         ContextMenuStrip3.Items.AddRange(New ToolStripItem() {コピーStrip_3, 貼り付けStrip_3, ToolStripSeparator1, 選択消去Strip_3, 全消去Strip_3, ToolStripSeparator2})
-        ContextMenuStrip3.Name = "ContextMenuStrip2"
+        ContextMenuStrip3.Name = "ContextMenuStrip3"
         ContextMenuStrip3.Size = New System.Drawing.Size(170, 104)
         '
         'コピーStrip_3
@@ -2116,7 +2116,7 @@ Partial Class Form_cloA
         '
         'MenuStrip1
         '
-        MenuStrip1.Items.AddRange(New ToolStripItem() {ファイルFToolStripMenuItem, 編集EToolStripMenuItem, 座標プロットDToolStripMenuItem, 設定SToolStripMenuItem, ヘルプHToolStripMenuItem})
+        MenuStrip1.Items.AddRange(New ToolStripItem() {ファイルFToolStripMenuItem, 編集EToolStripMenuItem, 作図DToolStripMenuItem, 設定SToolStripMenuItem, ヘルプHToolStripMenuItem})
         MenuStrip1.Location = New System.Drawing.Point(0, 0)
         MenuStrip1.Name = "MenuStrip1"
         MenuStrip1.Size = New System.Drawing.Size(687, 24)
@@ -2226,12 +2226,12 @@ Partial Class Form_cloA
         ToolStripSeparator6.Name = "ToolStripSeparator6"
         ToolStripSeparator6.Size = New System.Drawing.Size(167, 6)
         '
-        '座標プロットDToolStripMenuItem
+        '作図DToolStripMenuItem
         '
-        座標プロットDToolStripMenuItem.DropDownItems.AddRange(New ToolStripItem() {ToolStripSeparator8, クロソイド作図Menu, ToolStripSeparator15})
-        座標プロットDToolStripMenuItem.Name = "座標プロットDToolStripMenuItem"
-        座標プロットDToolStripMenuItem.Size = New System.Drawing.Size(59, 20)
-        座標プロットDToolStripMenuItem.Text = "作図(&D)"
+        作図DToolStripMenuItem.DropDownItems.AddRange(New ToolStripItem() {ToolStripSeparator8, クロソイド作図Menu, ToolStripSeparator15})
+        作図DToolStripMenuItem.Name = "作図DToolStripMenuItem"
+        作図DToolStripMenuItem.Size = New System.Drawing.Size(59, 20)
+        作図DToolStripMenuItem.Text = "作図(&D)"
         '
         'ToolStripSeparator8
         '

@@ -82,7 +82,7 @@ Partial Friend Class Form_cloA
 		End If
 	End Sub
 	
-	Private Sub Text_IPNo_Off_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles Txt_SNoOff.KeyPress
+	Private Sub Txt_SNoOff_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles Txt_SNoOff.KeyPress
 		If (eventArgs.KeyChar < "0"c Or eventArgs.KeyChar > "9"c) And eventArgs.KeyChar <> vbBack And eventArgs.KeyChar <> "." Then
 			eventArgs.Handled = True
 		End If
@@ -186,7 +186,7 @@ Partial Friend Class Form_cloA
 	''' Lbl_WR1 is also switched by Chk_dWR, so its state follows whichever of the two boxes changed
 	''' last.
 	''' </summary>
-	Private Sub Chk_Wr_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Chk_WR.CheckStateChanged
+	Private Sub Chk_WR_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Chk_WR.CheckStateChanged
 		If Chk_WR.CheckState = CheckState.Checked Then
 			Text_WR.Enabled = True
 			Lbl_WR1.Enabled = True
@@ -470,7 +470,7 @@ Partial Friend Class Form_cloA
 		End With
 	End Sub
 	
-	Private Sub Text_IPNo_Off_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Txt_SNoOff.Enter
+	Private Sub Txt_SNoOff_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Txt_SNoOff.Enter
 		With Txt_SNoOff
 			Dim selPos As Integer
 			selPos = InStr((.Text), .Text)
@@ -527,7 +527,7 @@ Partial Friend Class Form_cloA
 		Text_NOtxt_Off.Text = Format(Val(Text_NOtxt_Off.Text), "0.000")
 	End Sub
 	
-	Private Sub Text_IPNo_Off_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Txt_SNoOff.Leave
+	Private Sub Txt_SNoOff_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Txt_SNoOff.Leave
 		Txt_SNoOff.Text = Format(Val(Txt_SNoOff.Text), "0.000")
 	End Sub
 	

@@ -252,7 +252,7 @@ Partial Class Form_cloA
 
 
     'リンクラベルがクリックされた
-    Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object,
+    Private Sub Lbl_URLtxt_LinkClicked(ByVal sender As System.Object,
      ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles Lbl_URLtxt.LinkClicked
         'クリックされたことにする
         Lbl_URLtxt.LinkVisited = True
@@ -373,7 +373,7 @@ ERR05:
     '«個別処理»　作図
     '=================================================================
 
-    Private Sub 座標プロットMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles クロソイド作図Menu.Click, Cmd_catTxt.Click
+    Private Sub クロソイド作図Menu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles クロソイド作図Menu.Click, Cmd_catTxt.Click
 
 
         Draw_Closoid()

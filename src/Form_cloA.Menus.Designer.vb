@@ -44,7 +44,7 @@ Partial Class Form_cloA
     Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
     Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
     Friend WithEvents Cmd_Cancel As System.Windows.Forms.Button
-    Friend WithEvents 座標プロットDToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 作図DToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents クロソイド作図Menu As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator15 As System.Windows.Forms.ToolStripSeparator

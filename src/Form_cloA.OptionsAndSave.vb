@@ -110,7 +110,7 @@ Partial Friend Class Form_cloA
         Chk_IP.Enabled = True
     End Sub
 
-    Private Sub Chk_IPNo2_CheckStateChanged(sender As Object, e As EventArgs) Handles Chk_IPNo.CheckStateChanged
+    Private Sub Chk_IPNo_CheckStateChanged(sender As Object, e As EventArgs) Handles Chk_IPNo.CheckStateChanged
         If Chk_IPNo.CheckState = CheckState.Checked Then
             Txt_IPNo.Enabled = True
         Else
