@@ -138,8 +138,8 @@ Partial Friend Class Form_cloA
 
         If itemp > 1000 Or itemp1 > 1000 Then
             Beep()
-            ' Style 36 is Yes/No buttons with a question icon. Any answer other than Yes cancels.
-            If MsgBox("分割数が多くなります、作図してもよろしいですか？", 36, "作図分割数確認") _
+            ' Any answer other than Yes cancels.
+            If MsgBox("分割数が多くなります、作図してもよろしいですか？", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "作図分割数確認") _
                                           <> MsgBoxResult.Yes Then
                 If Opt_pit.Checked = True Then
                     Text_pit.Focus()
@@ -153,11 +153,10 @@ Partial Friend Class Form_cloA
             End If
         End If
 
-        ' A count above 5000 also passed the 1000 check, so the user confirms twice. Style 20 is
-        ' Yes/No with a critical icon.
+        ' A count above 5000 also passed the 1000 check, so the user confirms twice.
         If itemp > 5000 Or itemp1 > 5000 Then
             Beep()
-            If MsgBox("分割数が非常に多く5000個を超えます、本当に作図してもよろしいですか？", 20, "作図分割数確認") _
+            If MsgBox("分割数が非常に多く5000個を超えます、本当に作図してもよろしいですか？", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, "作図分割数確認") _
                                           <> MsgBoxResult.Yes Then
 
                 If Opt_pit.Checked = True Then

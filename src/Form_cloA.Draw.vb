@@ -281,7 +281,7 @@ Partial Friend Class Form_cloA
 
         Catch ex As Exception
             Beep()
-            MsgBox("予期せぬエラーが発生しました、「クロソイド作図」を終了します。" & Chr(13) & "ご迷惑をおかけして申し訳ございません", vbQuestion, "エラーが発生しました")
+            MsgBox("予期せぬエラーが発生しました、「クロソイド作図」を終了します。" & vbCr & "ご迷惑をおかけして申し訳ございません", vbQuestion, "エラーが発生しました")
 
         Finally
             ACAD_Kaiho(False)

@@ -63,9 +63,8 @@ Partial Friend Class Form_cloA
 	
 	Private Sub Txt_StartNo_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Txt_StartNo.KeyPress
 		
-		' Keys.D0 and Keys.D9 are 48 and 57, so Chr gives "0" and "9" and the digit range matches
-		' the other handlers. This field also accepts "-" and "+".
-		If (e.KeyChar < Chr(Keys.D0) Or e.KeyChar > Chr(Keys.D9)) And e.KeyChar <> vbBack And e.KeyChar <> "." And e.KeyChar <> "-" And e.KeyChar <> "+" Then
+		' This field also accepts "-" and "+".
+		If (e.KeyChar < "0"c Or e.KeyChar > "9"c) And e.KeyChar <> vbBack And e.KeyChar <> "." And e.KeyChar <> "-" And e.KeyChar <> "+" Then
 			e.Handled = True
 		End If
 		

@@ -4,15 +4,15 @@ Partial Friend Class Form_cloA
     Inherits System.Windows.Forms.Form
 
     Private Sub Chk_MainPoint_CheckStateChanged(sender As Object, e As EventArgs) Handles Chk_MainPoint.CheckStateChanged
-        ' CheckState 1 is Checked, so Indeterminate (2) counts as off here.
-        If sender.checkstate = 1 Then
+        ' Indeterminate counts as off here.
+        If sender.CheckState = CheckState.Checked Then
             Call Grp_Enabled(Grp_MainPoint, "Chk_MainPoint", True, "")
         Else
             Call Grp_Enabled(Grp_MainPoint, "Chk_MainPoint", False, "")
         End If
         ' Grp_StartNo stays on while any of the five boxes is checked. The same test is repeated
         ' in the handlers of all five boxes, so a box added to it must be added to each.
-        If Chk_BL.CheckState = 1 Or Chk_NO.CheckState = 1 Or Chk_TNo.CheckState = 1 Or Chk_MainPoint.CheckState = 1 Or Chk_No_Pitch.CheckState = 1 Then
+        If Chk_BL.CheckState = CheckState.Checked Or Chk_NO.CheckState = CheckState.Checked Or Chk_TNo.CheckState = CheckState.Checked Or Chk_MainPoint.CheckState = CheckState.Checked Or Chk_No_Pitch.CheckState = CheckState.Checked Then
             Grp_StartNo.Enabled = True
         Else
             Grp_StartNo.Enabled = False
@@ -20,7 +20,7 @@ Partial Friend Class Form_cloA
 
         ' Grp_Housen depends only on Chk_TNo, Chk_MainPoint and Chk_No_Pitch, so the Chk_BL and
         ' Chk_NO handlers leave it alone.
-        If Chk_TNo.CheckState = 1 Or Chk_MainPoint.CheckState = 1 Or Chk_No_Pitch.CheckState = 1 Then
+        If Chk_TNo.CheckState = CheckState.Checked Or Chk_MainPoint.CheckState = CheckState.Checked Or Chk_No_Pitch.CheckState = CheckState.Checked Then
             Grp_Housen.Enabled = True
         Else
             Grp_Housen.Enabled = False
@@ -29,18 +29,18 @@ Partial Friend Class Form_cloA
     End Sub
 
     Private Sub Chk_No_Pitch_CheckStateChanged(sender As Object, e As EventArgs) Handles Chk_No_Pitch.CheckStateChanged
-        If sender.checkstate = 1 Then
+        If sender.CheckState = CheckState.Checked Then
             Call Grp_Enabled(Grp_Sokuten, "Chk_No_Pitch", True, "")
         Else
             Call Grp_Enabled(Grp_Sokuten, "Chk_No_Pitch", False, "")
         End If
-        If Chk_BL.CheckState = 1 Or Chk_NO.CheckState = 1 Or Chk_TNo.CheckState = 1 Or Chk_MainPoint.CheckState = 1 Or Chk_No_Pitch.CheckState = 1 Then
+        If Chk_BL.CheckState = CheckState.Checked Or Chk_NO.CheckState = CheckState.Checked Or Chk_TNo.CheckState = CheckState.Checked Or Chk_MainPoint.CheckState = CheckState.Checked Or Chk_No_Pitch.CheckState = CheckState.Checked Then
             Grp_StartNo.Enabled = True
         Else
             Grp_StartNo.Enabled = False
         End If
 
-        If Chk_TNo.CheckState = 1 Or Chk_MainPoint.CheckState = 1 Or Chk_No_Pitch.CheckState = 1 Then
+        If Chk_TNo.CheckState = CheckState.Checked Or Chk_MainPoint.CheckState = CheckState.Checked Or Chk_No_Pitch.CheckState = CheckState.Checked Then
             Grp_Housen.Enabled = True
         Else
             Grp_Housen.Enabled = False
@@ -59,7 +59,7 @@ Partial Friend Class Form_cloA
             Lbl_WL1.Enabled = False
             Chk_NO2.Enabled = False
         End If
-        If Chk_BL.CheckState = 1 Or Chk_NO.CheckState = 1 Or Chk_TNo.CheckState = 1 Or Chk_MainPoint.CheckState = 1 Or Chk_No_Pitch.CheckState = 1 Then
+        If Chk_BL.CheckState = CheckState.Checked Or Chk_NO.CheckState = CheckState.Checked Or Chk_TNo.CheckState = CheckState.Checked Or Chk_MainPoint.CheckState = CheckState.Checked Or Chk_No_Pitch.CheckState = CheckState.Checked Then
             Grp_StartNo.Enabled = True
         Else
             Grp_StartNo.Enabled = False
@@ -76,7 +76,7 @@ Partial Friend Class Form_cloA
             Text_NO.Enabled = False
             Label18.Enabled = False
         End If
-        If Chk_BL.CheckState = 1 Or Chk_NO.CheckState = 1 Or Chk_TNo.CheckState = 1 Or Chk_MainPoint.CheckState = 1 Or Chk_No_Pitch.CheckState = 1 Then
+        If Chk_BL.CheckState = CheckState.Checked Or Chk_NO.CheckState = CheckState.Checked Or Chk_TNo.CheckState = CheckState.Checked Or Chk_MainPoint.CheckState = CheckState.Checked Or Chk_No_Pitch.CheckState = CheckState.Checked Then
             Grp_StartNo.Enabled = True
         Else
             Grp_StartNo.Enabled = False
@@ -85,13 +85,13 @@ Partial Friend Class Form_cloA
     End Sub
 
     Private Sub Chk_TNo_CheckStateChanged(sender As Object, e As EventArgs) Handles Chk_TNo.CheckStateChanged
-        If Chk_BL.CheckState = 1 Or Chk_NO.CheckState = 1 Or Chk_TNo.CheckState = 1 Or Chk_MainPoint.CheckState = 1 Or Chk_No_Pitch.CheckState = 1 Then
+        If Chk_BL.CheckState = CheckState.Checked Or Chk_NO.CheckState = CheckState.Checked Or Chk_TNo.CheckState = CheckState.Checked Or Chk_MainPoint.CheckState = CheckState.Checked Or Chk_No_Pitch.CheckState = CheckState.Checked Then
             Grp_StartNo.Enabled = True
         Else
             Grp_StartNo.Enabled = False
         End If
 
-        If Chk_TNo.CheckState = 1 Or Chk_MainPoint.CheckState = 1 Or Chk_No_Pitch.CheckState = 1 Then
+        If Chk_TNo.CheckState = CheckState.Checked Or Chk_MainPoint.CheckState = CheckState.Checked Or Chk_No_Pitch.CheckState = CheckState.Checked Then
             Grp_Housen.Enabled = True
         Else
             Grp_Housen.Enabled = False
@@ -136,13 +136,12 @@ Partial Friend Class Form_cloA
         If eventSender.Checked Then
             If Opt_Suritu.Checked Then
                 ' The checked option is shown in magenta and the other in the system ControlText
-                ' colour, since &H80000012 is an OLE system colour index. Only the option that
-                ' becomes checked acts, and it sets both colours.
-                Opt_Suritu.ForeColor = System.Drawing.ColorTranslator.FromOle(&HFF00FF)
-                Opt_Kousuri.ForeColor = System.Drawing.ColorTranslator.FromOle(&H80000012)
+                ' colour. Only the option that becomes checked acts, and it sets both colours.
+                Opt_Suritu.ForeColor = Color.Magenta
+                Opt_Kousuri.ForeColor = SystemColors.ControlText
             Else
-                Opt_Suritu.ForeColor = System.Drawing.ColorTranslator.FromOle(&H80000012)
-                Opt_Kousuri.ForeColor = System.Drawing.ColorTranslator.FromOle(&HFF00FF)
+                Opt_Suritu.ForeColor = SystemColors.ControlText
+                Opt_Kousuri.ForeColor = Color.Magenta
             End If
         End If
     End Sub
@@ -150,11 +149,11 @@ Partial Friend Class Form_cloA
     Private Sub Opt_Kousuri_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Opt_Kousuri.CheckedChanged
         If eventSender.Checked Then
             If Opt_Kousuri.Checked Then
-                Opt_Kousuri.ForeColor = System.Drawing.ColorTranslator.FromOle(&HFF00FF)
-                Opt_Suritu.ForeColor = System.Drawing.ColorTranslator.FromOle(&H80000012)
+                Opt_Kousuri.ForeColor = Color.Magenta
+                Opt_Suritu.ForeColor = SystemColors.ControlText
             Else
-                Opt_Kousuri.ForeColor = System.Drawing.ColorTranslator.FromOle(&H80000012)
-                Opt_Suritu.ForeColor = System.Drawing.ColorTranslator.FromOle(&HFF00FF)
+                Opt_Kousuri.ForeColor = SystemColors.ControlText
+                Opt_Suritu.ForeColor = Color.Magenta
             End If
         End If
 
@@ -486,7 +485,7 @@ L0:
                 '====エラー
             Catch ex As Exception
                 Beep()
-                setErr1 = MsgBox("予期せぬエラーが発生しました、データ保存を中断します。" & Chr(13) & _
+                setErr1 = MsgBox("予期せぬエラーが発生しました、データ保存を中断します。" & vbCr & _
                       "ご迷惑をおかけして申し訳ございません。エラー「setErr1」", MsgBoxStyle.Question, "エラーが発生しました")
                 Exit Sub
             Finally

@@ -427,7 +427,7 @@ End Sub
 
         Catch ex As Exception
             Beep()
-            MsgBox("予期せぬエラーが発生しました、「CADより取得」を終了します。" & Chr(13) & "ご迷惑をおかけして申し訳ございません", vbQuestion, "エラーが発生しました")
+            MsgBox("予期せぬエラーが発生しました、「CADより取得」を終了します。" & vbCr & "ご迷惑をおかけして申し訳ございません", vbQuestion, "エラーが発生しました")
 
         Finally
             ' Finally also runs on each Exit Sub inside the Try, so ACAD_Kaiho(False) is called on
