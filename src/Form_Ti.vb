@@ -10,7 +10,7 @@ Public Class Form_Ti
         ' 10000 (10 s) need confirmation.
         ' The wait is kept as it was when the user answers No.
         If Val(Combo_Ti.Text) > 10000 Then
-            If MsgBox("作図待機時間が大きすぎます。本当によろしいですか?", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Critical, MsgBoxStyle), "作図待機時間確認") = MsgBoxResult.No Then
+            If MsgBox("作図待機時間が大きすぎます。本当によろしいですか?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, "作図待機時間確認") = MsgBoxResult.No Then
                 Exit Sub
             End If
         End If

@@ -460,12 +460,12 @@ Partial Friend Class Form_cloA
                                     ' only sets the displayed text.
                                     Case "01"   '追加のコンボボックスの場合
                                         cboTmp.Items.Clear()     '一旦クリア
-                                        Dim strArray() As String = strInArray1(3).Split(CChar("/"))   '区切り文字検索
+                                        Dim strArray() As String = strInArray1(3).Split("/"c)   '区切り文字検索
                                         ' Adds every slash-separated piece except the last. For
                                         ' example, "a/b/c/" splits into a, b, c and an empty
                                         ' piece, and only a, b and c are added.
-                                        For i2 = 0 To strArray.ToArray.Length - 1 - 1 '三段目まで
-                                            cboTmp.Items.Add(CStr(strArray(i2))) '分割された文字列を追加
+                                        For i2 = 0 To strArray.Length - 1 - 1 '三段目まで
+                                            cboTmp.Items.Add(strArray(i2)) '分割された文字列を追加
                                         Next
                                     Case "02"
                                         If i <= 0 Then  'デフォルト値を表示

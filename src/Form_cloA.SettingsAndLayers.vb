@@ -360,7 +360,7 @@ End Sub
 
     Private Sub Button8_Click(sender As System.Object, e As System.EventArgs) Handles Button8.Click
         ' Answering No leaves the layer lists and selections untouched.
-        If MsgBox("現在の画層設定はクリアされます、よろしいですか？", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Question, MsgBoxStyle), "設定クリア確認") = MsgBoxResult.Yes Then
+        If MsgBox("現在の画層設定はクリアされます、よろしいですか？", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "設定クリア確認") = MsgBoxResult.Yes Then
             Cmb_Lay_NoTxt.Items.Clear()
             Cmb_Lay_BL.Items.Clear()
             Cmb_Lay_IPTxt.Items.Clear()
@@ -410,7 +410,7 @@ End Sub
                 Exit Sub
             End If
 
-            If MsgBox("AutoCADより画層を読み込みます、現在の値はクリアされます、よろしいですか？", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Question, MsgBoxStyle), "データ読込み確認") = MsgBoxResult.No Then
+            If MsgBox("AutoCADより画層を読み込みます、現在の値はクリアされます、よろしいですか？", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "データ読込み確認") = MsgBoxResult.No Then
                 Exit Sub
             End If
             ' Clears TopMost so the CAD window can come to the front while layers are read.

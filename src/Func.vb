@@ -1328,11 +1328,8 @@ Module Func
 
         ' L0 runs along P1→P2 and a positive L1 runs to the right of it: for P1(0,0), P2(1,0) the
         ' result is (L0, -L1). Equal points give angle 0, so the +X axis is used.
-        Dim i = X1 + L0 * Re1 + L1 * Re2
-        Dim k = Y1 + L0 * Re2 - L1 * Re1
-
-        Xa = i
-        Ya = k
+        Xa = X1 + L0 * Re1 + L1 * Re2
+        Ya = Y1 + L0 * Re2 - L1 * Re1
 
         OutMat(0) = Xa
         OutMat(1) = Ya

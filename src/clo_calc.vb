@@ -2,34 +2,28 @@ Class clo_calc
     Public R2, R, a, R1, L1, L2 As Single
     Public Y1, X1, X2, Y2 As Double
     Function Lo(ByVal a As Single, ByVal R As Single) As Single
-        Dim L As Single = (a ^ 2) / (R)
-        Lo = L
+        Lo = (a ^ 2) / (R)
     End Function
 
     Function Xo(ByVal L As Single, ByVal R As Single) As Double
-        Dim X As Double = L * (1 - ((L / (R)) ^ 2) / 40 + ((L / (R)) ^ 4) / 3456 - ((L / (R)) ^ 6) / 599040)
-        Xo = X
+        Xo = L * (1 - ((L / (R)) ^ 2) / 40 + ((L / (R)) ^ 4) / 3456 - ((L / (R)) ^ 6) / 599040)
     End Function
     Function Yo(ByVal L As Single, ByVal R As Single) As Double
-        Dim Y As Double = ((L ^ 2) / (6 * R)) * (1 - ((L / (R)) ^ 2) / 56 + ((L / (R)) ^ 4) / 7040 - ((L / (R)) ^ 6) / 1612800)
-        Yo = Y
+        Yo = ((L ^ 2) / (6 * R)) * (1 - ((L / (R)) ^ 2) / 56 + ((L / (R)) ^ 4) / 7040 - ((L / (R)) ^ 6) / 1612800)
     End Function
     Function Xn(ByVal L As Single, ByVal a As Single) As Double
         ' Side effect: overwrites the public field R with A²/L, the clothoid relation R·L = A². Yn
         ' does the same.
         R = ((a ^ 2) / (L))
-        Dim X As Double = L * (1 - ((L / (R)) ^ 2) / 40 + ((L / (R)) ^ 4) / 3456 - ((L / (R)) ^ 6) / 599040)
-        Xn = X
+        Xn = L * (1 - ((L / (R)) ^ 2) / 40 + ((L / (R)) ^ 4) / 3456 - ((L / (R)) ^ 6) / 599040)
     End Function
     Function Yn(ByVal L As Single, ByVal a As Single) As Double
         R = ((a ^ 2) / (L))
-        Dim Y As Double = ((L ^ 2) / (6 * R)) * (1 - ((L / (R)) ^ 2) / 56 + ((L / (R)) ^ 4) / 7040 - ((L / (R)) ^ 6) / 1612800)
-        Yn = Y
+        Yn = ((L ^ 2) / (6 * R)) * (1 - ((L / (R)) ^ 2) / 56 + ((L / (R)) ^ 4) / 7040 - ((L / (R)) ^ 6) / 1612800)
     End Function
     Function τrg(ByVal L As Single, ByVal a As Single) As Double
         ' Tangent angle in radians: L²/(2A²). Example: L = 50, A = 100 gives 0.125.
-        Dim X = ((L / (a)) ^ 2) / 2
-        τrg = X
+        τrg = ((L / (a)) ^ 2) / 2
     End Function
     Function τrgR(ByVal R1 As Single, ByVal L As Single, ByVal a As Single) As Double
         If R1 <= 0 Then
@@ -37,20 +31,17 @@ Class clo_calc
         Else
             L1 = ((a ^ 2) / (R1))
         End If
-        Dim X = (((L + L1) / (a)) ^ 2) / 2
-        τrgR = X
+        τrgR = (((L + L1) / (a)) ^ 2) / 2
     End Function
 
     Function DeltaW(ByVal W1 As Single, ByVal W2 As Single, ByVal L As Single, ByVal L1 As Single) As Double
-        Dim dW As Double = W1 + ((W2 - W1) / L) * L1
-        DeltaW = dW
+        DeltaW = W1 + ((W2 - W1) / L) * L1
     End Function
     Function DeltaWn(ByVal W1 As Single, ByVal W2 As Single, ByVal L As Single, ByVal L1 As Single) As Double
         Dim j As Double = L1 / L
         ' 4j³ − 3j⁴ is 0 at j = 0 and 1 at j = 1, with zero slope at both ends. j = 0.5 gives
         ' 0.3125.
-        Dim dWn As Double = W1 + ((4 * (j ^ 3)) - (3 * (j ^ 4))) * (W2 - W1)
-        DeltaWn = dWn
+        DeltaWn = W1 + ((4 * (j ^ 3)) - (3 * (j ^ 4))) * (W2 - W1)
     End Function
     ''' <summary>
     ''' Length between radii R1 and R2. Example: a = 100, R1 = 400, R2 = 200 gives 50 − 25 = 25. R1
