@@ -242,7 +242,7 @@ Partial Friend Class Form_cloA
         End If
 
 
-        '追加测点チェック
+        '追加測点チェック
         If Chk_TNo.CheckState = CheckState.Checked Then
             ' chkNO_list reports through msg4.
             Call chkNO_list()
@@ -289,7 +289,7 @@ L1:
 
         Call pass_Siyo()
 
-        Dim itemp As Single
+        Dim Dpi_Scale As Single
 
         Dim i As Integer
         ' The process list includes this process, so an upper bound above 0 means another copy
@@ -302,7 +302,7 @@ L1:
         ' Sizes below are designed for 120 DPI and scaled by this factor. Example: at 96 DPI the
         ' factor is 0.8, so a 100-wide column becomes 80.
         Using G As Graphics = Panel2.CreateGraphics()
-            itemp = G.DpiX / 120
+            Dpi_Scale = G.DpiX / 120
         End Using
 
         DataGridView1.ContextMenuStrip = ContextMenuStrip2
@@ -314,13 +314,13 @@ L1:
             .RowHeadersWidthSizeMode = DataGridViewRowHeadersWidthSizeMode.DisableResizing '行ヘッダーのサイズ変更不可
             .ColumnHeadersHeightSizeMode = DataGridViewColumnHeadersHeightSizeMode.DisableResizing '列ヘッダーの高さ変更不可
 
-            .RowHeadersWidth = 30 * itemp
-            .Columns(0).Width = 100 * itemp
-            .Columns(1).Width = 130 * itemp
+            .RowHeadersWidth = 30 * Dpi_Scale
+            .Columns(0).Width = 100 * Dpi_Scale
+            .Columns(1).Width = 130 * Dpi_Scale
             ' RowTemplate only affects rows created afterwards, so the row that already exists is
             ' sized on its own.
-            .Rows(0).Height = 25 * itemp
-            .RowTemplate.Height() = 25 * itemp
+            .Rows(0).Height = 25 * Dpi_Scale
+            .RowTemplate.Height() = 25 * Dpi_Scale
             .RowCount = 20                    '********** endco **********
 
             .AutoSizeRowsMode = DataGridViewAutoSizeRowsMode.None
@@ -337,14 +337,14 @@ L1:
             .Columns(0).Resizable = DataGridViewTriState.False '1列目のリサイズ不可
             .RowHeadersWidthSizeMode = DataGridViewRowHeadersWidthSizeMode.DisableResizing '行ヘッダーのサイズ変更不可
             .ColumnHeadersHeightSizeMode = DataGridViewColumnHeadersHeightSizeMode.DisableResizing '列ヘッダーの高さ変更不可
-            .RowHeadersWidth = 30 * itemp
-            .Columns(0).Width = 30 * itemp
-            .Columns(1).Width = 90 * itemp
-            .Columns(2).Width = 30 * itemp
-            .Columns(3).Width = 90 * itemp
+            .RowHeadersWidth = 30 * Dpi_Scale
+            .Columns(0).Width = 30 * Dpi_Scale
+            .Columns(1).Width = 90 * Dpi_Scale
+            .Columns(2).Width = 30 * Dpi_Scale
+            .Columns(3).Width = 90 * Dpi_Scale
 
-            .Rows(0).Height = 25 * itemp
-            .RowTemplate.Height() = 25 * itemp
+            .Rows(0).Height = 25 * Dpi_Scale
+            .RowTemplate.Height() = 25 * Dpi_Scale
             .RowCount = 5                    '********** endco **********
 
             .AutoSizeRowsMode = DataGridViewAutoSizeRowsMode.None

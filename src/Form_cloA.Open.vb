@@ -9,7 +9,7 @@ Partial Friend Class Form_cloA
         Dim i2 As Integer
         Dim I_Row1, I_Row2 As Integer
 
-        Dim strDefault As String
+        Dim strCtlName As String
         Dim cboTmp As System.Windows.Forms.ComboBox
         Dim i As Integer
 
@@ -440,17 +440,17 @@ Partial Friend Class Form_cloA
                 strInArray1 = Split(strInCsv, ";")
                 ' The E30 layout is tag;kind;control name;value. Field 2 names the control in
                 ' Grp_Gaso and field 3 carries the data.
-                strDefault = strInArray1(2)
+                strCtlName = strInArray1(2)
 
                 For Each obj As Object In Grp_Gaso.Controls      'グループボックス内の全コントロール
                     i = 0
                     ' Name is resolved at run time, so each control in the group is matched by its
                     ' exact name.
-                    If obj.Name = strDefault Then   'デフォルト値である場合
+                    If obj.Name = strCtlName Then   'デフォルト値である場合
 
                         ' Only controls named with the "Cmb_" prefix are handled; other matched
                         ' controls are skipped.
-                        Select Case strDefault.Substring(0, 4)
+                        Select Case strCtlName.Substring(0, 4)
                             Case "Cmb_"     'コンボボックスである場合
                                 ' A control named "Cmb_" that is not a ComboBox raises a cast
                                 ' error here and ends the load.
@@ -581,17 +581,17 @@ Partial Friend Class Form_cloA
                 strInCsv = strIn
                 strInArray1 = Split(strInCsv, ";")
                 strInCsv = strInArray1(1)
-                ' The office name is added only when it is new. Combo_Ti and Form_Ti_List are
+                ' The wait is added to the list only when it is new. Combo_Ti and Form_Ti_List are
                 ' extended together, so entries loaded from files are not duplicated.
                 If Form_Ti.Combo_Ti.Items.Contains(strInCsv) = False Then
                     Form_Ti.Combo_Ti.Items.Add(strInCsv)
-                    '事務所名をリストに追加
+                    '待機時間をリストに追加
                     clo_main_VBA.Form_Ti_List.Add(strInCsv)
                 End If
-                ' The text is set even when the name was already listed, so the file's office is
+                ' The text is set even when the wait was already listed, so the file's wait is
                 ' always the one shown.
-                Form_Ti.Combo_Ti.Text = strInCsv '事務所の部分(最後に表示)
-                ' Val reads only the leading number, so "12abc" gives 12 and a non-numeric name
+                Form_Ti.Combo_Ti.Text = strInCsv '待機時間(最後に表示)
+                ' Val reads only the leading number, so "12abc" gives 12 and a non-numeric text
                 ' gives 0. A number beyond Integer range overflows in CInt and goes to the error
                 ' handler.
                 clo_main_VBA.Ti = CInt(Val(strInCsv))

@@ -363,7 +363,7 @@ L0:
                 '測点文字
                 For Each oj In Grp_Gaso.Controls
                     Dim j, i As Integer
-                    Dim WWW0 As String
+                    Dim E30_Line As String
                     ' j restarts at 1 for every combo box, so each one writes an "01" line with
                     ' its items and a "02" line with its current text. Example: Cmb_A with items
                     ' "No" and "km" and text "No" gives "E30;01;Cmb_A;No/km/" and
@@ -373,19 +373,19 @@ L0:
                     ' every one named "Cmb_..." must be a ComboBox. Otherwise Substring or the
                     ' assignment below throws and the save stops in the Catch.
                     If oj.Name.Substring(0, 4) = "Cmb_" Then
-                        Dim WifName As Windows.Forms.ComboBox
-                        WifName = oj
-                        WWW0 = "E30;" & Format(j, "00") & ";" & oj.Name & ";"
-                        For i = 0 To WifName.Items.Count - 1
+                        Dim Cmb As Windows.Forms.ComboBox
+                        Cmb = oj
+                        E30_Line = "E30;" & Format(j, "00") & ";" & oj.Name & ";"
+                        For i = 0 To Cmb.Items.Count - 1
                             ' Items that are Nothing are left out. Every kept item ends with "/",
                             ' so the list ends with one too.
-                            If WifName.Items.Item(i) <> Nothing Then
-                                WWW0 = WWW0 & WifName.Items.Item(i).ToString & "/"
+                            If Cmb.Items.Item(i) <> Nothing Then
+                                E30_Line = E30_Line & Cmb.Items.Item(i).ToString & "/"
                             End If
                         Next
-                        SW.WriteLine(WWW0)
+                        SW.WriteLine(E30_Line)
                         j = j + 1
-                        SW.WriteLine("E30;" & Format(j, "00") & ";" & WifName.Name & ";" & WifName.Text)
+                        SW.WriteLine("E30;" & Format(j, "00") & ";" & Cmb.Name & ";" & Cmb.Text)
                     End If
 
                 Next
@@ -405,19 +405,19 @@ L0:
                     If i1 = DGV.Rows.Count Then Exit For
                     i2 = 0
                     Do
-                        Dim WWW As String
-                        WWW = DGV.Item(i2, i1).Value
+                        Dim Cell As String
+                        Cell = DGV.Item(i2, i1).Value
                         If i2 = 0 OrElse i2 = 2 Then
                             ' Nothing and an empty string both equal Nothing in this test, so a
                             ' blank cell in column 0 or 2 is written as "False", which Option
                             ' Strict Off turns into text. Example: cells True, 50, blank, 100 give
                             ' "F01;True,50,False,100".
-                            If WWW = Nothing Then WWW = False
+                            If Cell = Nothing Then Cell = False
                         End If
                         ' Each row becomes "F01;" plus the cells of columns 0 to 3, separated by
                         ' commas and ended by CRLF.
                         If i2 = 0 Then SW.Write("F01;")
-                        SW.Write(WWW)
+                        SW.Write(Cell)
                         If i2 <= 2 Then SW.Write(","c)
                         i2 = i2 + 1
                     Loop While i2 <= 3
@@ -441,12 +441,12 @@ L0:
                     If i3 = DGV1.Rows.Count - 1 Then Exit For
                     i4 = 0
                     Do
-                        Dim WWW As String
-                        WWW = DGV1.Item(i4, i3).Value
+                        Dim Cell As String
+                        Cell = DGV1.Item(i4, i3).Value
                         ' Each row becomes "H01;" plus columns 0 and 1, separated by one comma and
                         ' ended by CRLF.
                         If i4 = 0 Then SW.Write("H01;")
-                        SW.Write(WWW)
+                        SW.Write(Cell)
                         If i4 <= 0 Then SW.Write(","c)
                         i4 = i4 + 1
                     Loop While i4 <= 1

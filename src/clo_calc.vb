@@ -59,7 +59,7 @@ Class clo_calc
         End If
         Return L
     End Function
-#Region "бесконечно малый участок"
+#Region "微小区間"
     ''' <summary>
     ''' Reads field R2 before setting it, and overwrites L1, L2, R2, X1 and X2. Returns 0 when R1 is
     ''' nonzero and not greater than the current R2. dYn follows the same rules.
