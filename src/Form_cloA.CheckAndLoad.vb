@@ -297,7 +297,7 @@ L1:
         If UBound(System.Diagnostics.Process.GetProcessesByName(System.Diagnostics.Process.GetCurrentProcess().ProcessName)) > 0 Then
             MsgBox("すでに起動しています")
             End
-        End If    '********** endco **********
+        End If
 
         ' Sizes below are designed for 120 DPI and scaled by this factor. Example: at 96 DPI the
         ' factor is 0.8, so a 100-wide column becomes 80.
@@ -321,7 +321,7 @@ L1:
             ' sized on its own.
             .Rows(0).Height = 25 * Dpi_Scale
             .RowTemplate.Height() = 25 * Dpi_Scale
-            .RowCount = 20                    '********** endco **********
+            .RowCount = 20
 
             .AutoSizeRowsMode = DataGridViewAutoSizeRowsMode.None
 
@@ -345,7 +345,7 @@ L1:
 
             .Rows(0).Height = 25 * Dpi_Scale
             .RowTemplate.Height() = 25 * Dpi_Scale
-            .RowCount = 5                    '********** endco **********
+            .RowCount = 5
 
             .AutoSizeRowsMode = DataGridViewAutoSizeRowsMode.None
 
